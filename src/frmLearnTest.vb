@@ -443,8 +443,8 @@ Public Class frmLearnTest
                 If Not strLsnStus = "" Then
                     currentRow = myAL(intPoint)
                     lbJp.Text = currentRow(1)
-                    ' al2(0) to al2(2) are read unconditionally. At least three other rows in myAL
-                    ' need the same column-2 value.
+                    ' al2(0) to al2(2) are read unconditionally. At least three other rows in
+                    ' myALChois need the same column-2 value.
                     al2 = getQuestion(currentRow(2))
 
                     Ths(0).Text = currentRow(5)
@@ -457,19 +457,19 @@ Public Class frmLearnTest
                     Phons(1).Text = al2(0)(6)
                     Kanas(1).Text = al2(0)(7)
                     Oks(1).Text = "×"
-                    Newtb(1).Text = currentRow(1)
+                    Newtb(1).Text = al2(0)(1)
 
                     Ths(2).Text = al2(1)(5)
                     Phons(2).Text = al2(1)(6)
                     Kanas(2).Text = al2(1)(7)
                     Oks(2).Text = "×"
-                    Newtb(2).Text = currentRow(1)
+                    Newtb(2).Text = al2(1)(1)
 
                     Ths(3).Text = al2(2)(5)
                     Phons(3).Text = al2(2)(6)
                     Kanas(3).Text = al2(2)(7)
                     Oks(3).Text = "×"
-                    Newtb(3).Text = currentRow(1)
+                    Newtb(3).Text = al2(2)(1)
 
                     blIsCorrectAnsOn = True
 
@@ -669,7 +669,7 @@ Public Class frmLearnTest
         '初期化
         Dim currentRow As String()
 
-        For Each currentRow In myAL
+        For Each currentRow In myALChois
             ' Option Strict is off, so the string indexes "2" and "0" are converted by late
             ' binding and read columns 2 and 0.
             If currentRow(2) = myAL(intPoint)("2") Then

@@ -1,7 +1,7 @@
 Public Class mictest
 
 
-    Private Ret, Ret2, Ret3 As String
+    Private Ret As String = "", Ret2 As String = "", Ret3 As String = ""
 
     Private waveFile As String
 
