@@ -97,10 +97,21 @@ Friend Module Ui
     End Sub
 
     ''' <summary>
+    ''' Writes a log file under GC_DIR_LOG_LEARN, as the program would have left it.
+    ''' </summary>
+    Sub WriteLog(ByVal relative As String, ByVal text As String)
+        Directory.CreateDirectory(Path.GetDirectoryName(LogPath(relative)))
+        File.WriteAllText(LogPath(relative), text)
+    End Sub
+
+    ''' <summary>
     ''' Reads a log file that the program wrote under GC_DIR_LOG_LEARN, or "" where there is none.
     ''' </summary>
     Function Log(ByVal relative As String) As String
-        Dim p As String = Path.Combine(GC_DIR_LOG_LEARN, relative.Replace("\"c, Path.DirectorySeparatorChar))
-        Return If(File.Exists(p), File.ReadAllText(p).Trim(), "")
+        Return If(File.Exists(LogPath(relative)), File.ReadAllText(LogPath(relative)).Trim(), "")
+    End Function
+
+    Private Function LogPath(ByVal relative As String) As String
+        Return Path.Combine(GC_DIR_LOG_LEARN, relative.Replace("\"c, Path.DirectorySeparatorChar))
     End Function
 End Module
