@@ -31,7 +31,7 @@ Public Class JobTests
         Dim menu As New frmMenu
         OnDialog(Of frmSubMenu)(Sub() menu.showFrm("1"),
             Sub(subMenu)
-                Assert.Contains(subMenu.Controls.OfType(Of Label)(), Function(l) l.Text = "あいさつ[2]")
+                Assert.Contains("あいさつ[2]", Labels(subMenu))
                 Assert.Equal("スタート+ チェック- 再チェック- 再チャレンジ-", RowState(subMenu, "1"))
                 OnDialog(Of frmLearn)(AddressOf Row(subMenu, "1")(0).PerformClick,
                     Sub(learn)
@@ -50,12 +50,31 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub EveryCategoryListsItsSubcategoriesWithWordsAtBothLevels()
+        For Each level As String In {GC_STUDY_LEVEL_1, GC_STUDY_LEVEL_2}
+            UseShippedData(level)
+            For cat As Integer = 1 To 14
+                Dim learn As New frmSubMenu
+                learn.setStrCategoryCode(CStr(cat))
+                learn.init()
+                Dim test As New frmSubMenuTest
+                test.setStrCategoryCode(CStr(cat))
+                test.init()
+                For Each counts As String() In {Labels(learn), Labels(test)}
+                    Assert.Contains(counts, Function(t) t.EndsWith("]"))
+                    Assert.DoesNotContain(counts, Function(t) t.EndsWith("[0]"))
+                Next
+            Next
+        Next
+    End Sub
+
+    <Fact>
     Public Sub TestIsAnsweredWithKeysOneToFourAndTheSubmenuShowsTheProgress()
         UseShippedData(GC_STUDY_LEVEL_2)
         Dim menu As New frmMenuTest
         OnDialog(Of frmSubMenuTest)(Sub() menu.showFrm("2"),
             Sub(subMenu)
-                Assert.Contains(subMenu.Controls.OfType(Of Label)(), Function(l) l.Text = "数[4]")
+                Assert.Contains("数[4]", Labels(subMenu))
                 OnDialog(Of frmLearnTest)(AddressOf Row(subMenu, "1")(0).PerformClick,
                     Sub(test)
                         For i As Integer = 1 To 4
@@ -86,6 +105,11 @@ Public Class JobTests
         OnDialog(Of frmImprove)(AddressOf CType(Ctl(learn, "btImprove"), Button).PerformClick,
             Sub(improve)
                 Assert.Contains("ข้าว", Ctl(improve, "lbWord").Text)
+                ' An empty suggestion saves nothing and leaves the dialog open with a message.
+                CType(Ctl(improve, "btSave"), Button).PerformClick()
+                Assert.True(improve.Visible)
+                Assert.NotEqual("", Ctl(improve, "lbMessage").Text)
+                Assert.Equal("", Log("improve.txt"))
                 Ctl(improve, "tbImprove").Text = "お米とも訳せる"
                 CType(Ctl(improve, "btSave"), Button).PerformClick()
             End Sub)

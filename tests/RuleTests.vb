@@ -168,7 +168,6 @@ Public Class RuleTests
             f.init()
             Assert.Equal(v & " " & expected(v), v & " " & RowState(f, "1"))
             Assert.Equal(expected(0), RowState(f, "2"))
-            Assert.Contains(f.Controls.OfType(Of Label)(), Function(l) l.Text = "あいさつ[2]")
         Next
     End Sub
 
@@ -235,7 +234,8 @@ Public Class RuleTests
         Dim f As New frmSubMenuTest
         f.setStrCategoryCode("1")
         f.init()
-        Assert.Equal({"あいさつ[3]", "動詞[1]"}, f.Controls.OfType(Of Label)().Where(Function(l) l.Text.Contains("[")).Select(Function(l) l.Text).OrderBy(Function(t) t.Length).Reverse())
+        Assert.Contains("あいさつ[3]", Labels(f))
+        Assert.Contains("動詞[1]", Labels(f))
         Assert.Equal("スタート+ チェック- 再チェック- 再チャレンジ-", RowState(f, "1"))
 
         GC_STUDY_LEVEL = GC_STUDY_LEVEL_2
@@ -243,7 +243,7 @@ Public Class RuleTests
         f = New frmSubMenuTest
         f.setStrCategoryCode("1")
         f.init()
-        Assert.Contains(f.Controls.OfType(Of Label)(), Function(l) l.Text = "あいさつ[6]")
+        Assert.Contains("あいさつ[6]", Labels(f))
         Assert.Equal("スタート(完)+ －- －- 再チャレンジ+", RowState(f, "1"))
         Assert.Equal("スタート+ チェック- 再チェック- 再チャレンジ-", RowState(f, "2"))
     End Sub

@@ -49,6 +49,10 @@ Friend Module Ui
         Return f.Controls(name)
     End Function
 
+    Function Labels(ByVal f As Form) As String()
+        Return f.Controls.OfType(Of Label)().Select(Function(l) l.Text).ToArray()
+    End Function
+
     ''' <summary>
     ''' The four buttons of the submenu row whose Tag is the subcategory code, in screen order.
     ''' </summary>
