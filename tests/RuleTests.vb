@@ -124,26 +124,36 @@ Public Class RuleTests
     Private Shared ReadOnly StatusCases As String() =
         {"1,,,5", "1,i,,1", "2,,1,6", "2,i,1,2", "3,,2,3", "4,,5,7", "4,,6,8", "4,,3,4", "2,i,4,4", "1,i,7,7", "3,,8,8"}
 
-    <Fact>
-    Public Sub LearningStatusAfterEachLesson()
-        GC_STUDY_LEVEL = GC_STUDY_LEVEL_1
+    ''' <summary>
+    ''' Runs StatusCases on a new lesson form (frmLearn or frmLearnTest) of category 1, subcategory 1,
+    ''' whose status file and wrong and right word logs are named as given; a log name is followed by
+    ''' the lesson number.
+    ''' </summary>
+    Private Shared Sub AssertStatuses(ByVal newForm As Func(Of Object), ByVal statusFile As String, ByVal wrongLog As String, ByVal rightLog As String)
         For Each c As String In StatusCases
             Dim v() As String = c.Split(","c)
             GC_DIR_LOG_LEARN = NewLogDir()
-            If v(2) <> "" Then WriteLog("1\s11.txt", "1," & v(2) & vbCrLf)
-            If v(1) <> "" Then WriteLog("1\1\i1" & v(0) & ".txt", "L1")
-            Dim f As New frmLearn With {.strLsnStus = v(2)}
+            If v(2) <> "" Then WriteLog(statusFile, "1," & v(2) & vbCrLf)
+            If v(1) <> "" Then WriteLog(wrongLog & v(0) & ".txt", "W1")
+            Dim f As Object = newForm()
+            f.strLsnStus = v(2)
             f.setStrCategoryCode1("1")
             f.setStrCategoryCode2("1")
             f.setStrLesson(v(0))
             f.registStstus()
-            Assert.Equal(c & " 1," & v(3), c & " " & Log("1\s11.txt"))
+            Assert.Equal(c & " 1," & v(3), c & " " & Log(statusFile))
             ' Once the status is 4, 7 or 8, answers are no longer logged.
             If v(2) <> "" AndAlso "478".Contains(v(2)) Then
                 f.writeCorrectWordToFile()
-                Assert.Equal("", Log("1\1\c1" & v(0) & ".txt"))
+                Assert.Equal("", Log(rightLog & v(0) & ".txt"))
             End If
         Next
+    End Sub
+
+    <Fact>
+    Public Sub LearningStatusAfterEachLesson()
+        GC_STUDY_LEVEL = GC_STUDY_LEVEL_1
+        AssertStatuses(Function() New frmLearn, "1\s11.txt", "1\1\i1", "1\1\c1")
     End Sub
 
     <Fact>
@@ -214,18 +224,7 @@ Public Class RuleTests
 
     <Fact>
     Public Sub TestStatusAfterEachLesson()
-        For Each c As String In StatusCases
-            Dim v() As String = c.Split(","c)
-            GC_DIR_LOG_LEARN = NewLogDir()
-            If v(2) <> "" Then WriteLog("1\ts1.txt", "1," & v(2) & vbCrLf)
-            If v(1) <> "" Then WriteLog("1\1\ti" & v(0) & ".txt", "T1")
-            Dim f As New frmLearnTest With {.strLsnStus = v(2)}
-            f.setStrCategoryCode1("1")
-            f.setStrCategoryCode2("1")
-            f.setStrLesson(v(0))
-            f.registStstus()
-            Assert.Equal(c & " 1," & v(3), c & " " & Log("1\ts1.txt"))
-        Next
+        AssertStatuses(Function() New frmLearnTest, "1\ts1.txt", "1\1\ti", "1\1\tc")
     End Sub
 
     <Fact>
