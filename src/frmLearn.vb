@@ -131,7 +131,7 @@ Public Class frmLearn
         strFilePath = GC_DIR_PATH_FILE + GC_FILE_NAME_WORDS
 
         ' 閲覧回数が 2 or 3 の場合
-        If strLesson = "2" Or "3" Then
+        If strLesson = "2" Or strLesson = "3" Then
             '学習回数を表すファイルから
             strLogWordsPath = GC_DIR_LOG_LEARN + strCategoryCode1 + "\" + strCategoryCode2 + _
             "\i" + GC_STUDY_LEVEL + CStr(CInt(strLesson) - 1) + ".txt"
@@ -337,9 +337,8 @@ Public Class frmLearn
         End If
 
         ' The loop skips every word whose code is already in the i or c log of this lesson, so a
-        ' resumed lesson starts at the first word not yet answered. At least one such word must
-        ' remain from intPoint onward. Otherwise intPoint reaches myAL.Count and myAL(intPoint)
-        ' throws ArgumentOutOfRangeException.
+        ' resumed lesson starts at the first word not yet answered. The last word is never
+        ' skipped, so a lesson whose words are all answered shows it again and can be finished.
         Do Until blJudgeFlg And intPoint <= myAL.Count
 
             blHavingFlg = False
@@ -353,7 +352,7 @@ Public Class frmLearn
                 ' 1つ異なるカテゴリで不正解だった場合
                 blHavingFlg = True
             End If
-            If blHavingFlg Then
+            If blHavingFlg And intPoint < myAL.Count - 1 Then
                 ' 見る単語を次の物にする
                 intPoint = intPoint + 1
             Else
@@ -970,6 +969,7 @@ Public Class frmLearn
         Me.Hide()
         ' 所有者を指定してShowDialogする
         frmIm.ShowDialog(Me)
+        frmIm.Dispose()
         ' 自分を表示する
         Me.Show()
         ' Enter on a focused button clicks it. Moving focus to a check box keeps Enter for the

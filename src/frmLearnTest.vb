@@ -187,7 +187,7 @@ Public Class frmLearnTest
         '読み込むファイルパス
         strFilePath = GC_DIR_PATH_FILE & GC_FILE_NAME_WORDS_TEST
 
-        If strLesson = "2" Or "3" Then
+        If strLesson = "2" Or strLesson = "3" Then
             ' CInt(strLesson) - 1 picks the previous lesson's file of wrong answers, so lesson "3"
             ' reads ti2.txt.
             strCurLearnFilePath = GC_DIR_LOG_LEARN & strCategoryCode1 & "\" & strCategoryCode2 & "\ti" & CInt(strLesson) - 1 & ".txt"
@@ -387,10 +387,10 @@ Public Class frmLearnTest
 
         ReDim arr(3)
         'ランダム配列取得
-        arr(0) = rd.Next(0, 3)
+        arr(0) = rd.Next(0, 4)
         ' Each branch is a permutation of 0..3, so every array slot gets exactly one control. For
         ' example, arr = {1, 0, 3, 2} puts lbAnsThai2 at Ths(0), so the correct answer shows in
-        ' position (2).
+        ' position (2). Each of the four branches puts it in another position.
         If arr(0) = 0 Then
             arr(1) = 2
             arr(2) = 1
@@ -404,8 +404,8 @@ Public Class frmLearnTest
             arr(2) = 1
             arr(3) = 0
         ElseIf arr(0) = 3 Then
-            arr(1) = 0
-            arr(2) = 1
+            arr(1) = 1
+            arr(2) = 0
             arr(3) = 2
         End If
 
@@ -607,7 +607,9 @@ Public Class frmLearnTest
             End If
 
             '既に確認済みの単語は飛ばす
-            If strIsWordLearned Then
+            ' The last word is never skipped, so a session whose words are all answered shows it
+            ' again and can be finished.
+            If strIsWordLearned And intPoint < myAL.Count - 1 Then
 
                 ' lbWordCnt is updated by the callers after showWord returns, so the skipped words
                 ' show in the counter.
@@ -664,7 +666,7 @@ Public Class frmLearnTest
         Dim strAnswers As New ArrayList
         Dim i As Integer
         Dim answer As Integer
-        Dim r As Random
+        Dim r As New Random
 
         '初期化
         Dim currentRow As String()
@@ -683,8 +685,7 @@ Public Class frmLearnTest
         If strAnswers.Count > 3 Then
             ' Random rows are removed until three remain. Seven candidates take four removals.
             For i = 0 To strAnswers.Count - 1
-                r = New Random
-                answer = r.Next(0, strAnswers.Count - 1)
+                answer = r.Next(0, strAnswers.Count)
                 strAnswers.RemoveAt(answer)
                 If strAnswers.Count <= 3 Then
                     Exit For

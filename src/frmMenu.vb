@@ -118,6 +118,7 @@ Public Class frmMenu
         ' ShowDialog blocks until the submenu closes, so the menu stays hidden for that whole
         ' time; a modeless Show would let the next line bring it straight back.
         frmSub.ShowDialog()
+        frmSub.Dispose()
         ' Runs only after the submenu has closed.
         Me.Show()
     End Sub

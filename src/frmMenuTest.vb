@@ -15,6 +15,7 @@ Public Class frmMenuTest
         ' ShowDialog blocks until the sub-menu closes, so the menu stays hidden for that whole
         ' time and reappears only afterwards.
         f.ShowDialog()
+        f.Dispose()
         Me.Show()
     End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

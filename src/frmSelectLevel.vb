@@ -41,6 +41,7 @@ Public Class frmSelectLevel
         ' As in frmMenu, this form stays hidden until the dialog closes.
         Me.Hide()
         frm.ShowDialog()
+        frm.Dispose()
         Me.Show()
     End Sub
 End Class

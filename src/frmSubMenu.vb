@@ -1803,6 +1803,7 @@ Public Class frmSubMenu
         ' form closes.
         Me.Hide()
         frmSub.ShowDialog()
+        frmSub.Dispose()
         ' Progress is reread after the lesson closes, so the buttons reflect what the lesson
         ' recorded. It runs before Show, so the menu reappears already updated.
         registStstus()

@@ -1244,6 +1244,7 @@ Public Class frmSubMenuTest
 
         'フォームの表示
         frm.ShowDialog()
+        frm.Dispose()
 
         ''ステータス登録
         registStstus()

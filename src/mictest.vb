@@ -27,13 +27,17 @@ Public Class mictest
         ' The recording exists only in the Rec device until it is saved, so save must run before
         ' close.
         mciSendString("stop Rec", Ret, 255, 0)
+        ' A file still open from Play can't be saved over, so it is closed first.
+        mciSendString("close " & waveFile, Ret3, 255, 0)
         mciSendString(Cmd, Ret2, 255, 0)
         mciSendString("close Rec", Ret3, 255, 0)
     End Sub
 
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        ' waveFile is set only by Button2_Click, so playback needs a saved recording first.
+        ' waveFile is set only by Button2_Click, so playback needs a saved recording first. A file
+        ' left open by an earlier Play is closed first, so that it opens and plays again.
+        mciSendString("Close " & waveFile, Ret3, 255, 0)
         Dim Cmd As String = "Open " & waveFile
         mciSendString(Cmd, Ret, 255, 0)
         Cmd = "Play " & waveFile

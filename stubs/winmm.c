@@ -3,7 +3,8 @@
  * Not the Windows library: it answers the mciSendStringA commands that mictest sends.
  * There is no microphone: "save" writes a valid WAV file in the format that "set" asked for,
  * holding silence as long as the recording ran. Nothing is played; "Open" and "Play" check
- * that the file exists. The return string is never written.
+ * that the file exists. As on Windows, a file stays open from "Open" to its "Close": until then
+ * it can't be opened again nor saved over. The return string is never written.
  */
 #include <stdio.h>
 #include <stdlib.h>
@@ -12,10 +13,13 @@
 #include <time.h>
 
 #define MCIERR_UNRECOGNIZED_COMMAND 261
+#define MCIERR_DEVICE_OPEN 263
 #define MCIERR_FILE_NOT_FOUND 275
+#define MCIERR_FILE_NOT_SAVED 286
 
 static long channels = 1, samplespersec = 11025, bytespersec = 11025, alignment = 1, bitspersample = 8;
 static double started = -1, recorded = 0;
+static char opened[256] = "";
 
 static double now(void)
 {
@@ -78,12 +82,23 @@ unsigned int mciSendStringA(const char *command, char *ret, unsigned int retLen,
         return 0;
     }
     if (!strcasecmp(words[0], "record")) { started = now(); return 0; }
-    if (!strcasecmp(words[0], "save")) return n > 2 ? save(words[2]) : MCIERR_FILE_NOT_FOUND;
-    if (!strcasecmp(words[0], "open") || !strcasecmp(words[0], "play")) return exists(n > 1 ? words[1] : NULL);
+    if (!strcasecmp(words[0], "save")) {
+        if (n < 3) return MCIERR_FILE_NOT_FOUND;
+        return strcasecmp(words[2], opened) ? save(words[2]) : MCIERR_FILE_NOT_SAVED;
+    }
+    if (!strcasecmp(words[0], "open")) {
+        unsigned int err = n > 1 && !strcasecmp(words[1], opened) ? MCIERR_DEVICE_OPEN : exists(n > 1 ? words[1] : NULL);
+        if (!err) snprintf(opened, sizeof opened, "%s", words[1]);
+        return err;
+    }
+    if (!strcasecmp(words[0], "play")) return exists(n > 1 ? words[1] : NULL);
     if (!strcasecmp(words[0], "stop")) {
         if (started >= 0) { recorded += now() - started; started = -1; }
         return 0;
     }
-    if (!strcasecmp(words[0], "close")) return 0;
+    if (!strcasecmp(words[0], "close")) {
+        if (n > 1 && !strcasecmp(words[1], opened)) opened[0] = 0;
+        return 0;
+    }
     return MCIERR_UNRECOGNIZED_COMMAND;
 }

@@ -124,18 +124,24 @@ Public Class JobTests
         start.Show()
         OnDialog(Of mictest)(AddressOf CType(Ctl(start, "btMic"), Button).PerformClick,
             Sub(mic)
-                CType(Ctl(mic, "Button1"), Button).PerformClick()
+                Dim click = Sub(b As String) CType(Ctl(mic, b), Button).PerformClick()
+                click("Button1")
                 Threading.Thread.Sleep(500)
-                For Each b As String In {"Button2", "Button3", "Button4"}
-                    CType(Ctl(mic, b), Button).PerformClick()
-                Next
+                click("Button2")
+                Dim wav() As Byte = File.ReadAllBytes("aaa.wav")
+                Assert.Equal("RIFF", Text.Encoding.ASCII.GetString(wav, 0, 4))
+                Assert.Equal("WAVE", Text.Encoding.ASCII.GetString(wav, 8, 4))
+                ' 44100 samples of 16 bits a second: 0.5 s is 44100 bytes
+                Assert.InRange(BitConverter.ToInt32(wav, 40), 44100, 88200)
+                ' Played twice and never stopped, the file is still saved over by a new recording.
+                click("Button3")
+                click("Button3")
+                click("Button1")
+                click("Button2")
+                Assert.InRange(BitConverter.ToInt32(File.ReadAllBytes("aaa.wav"), 40), 0, 22050)
+                click("Button4")
                 mic.Close()
             End Sub)
         start.Close()
-        Dim wav() As Byte = File.ReadAllBytes("aaa.wav")
-        Assert.Equal("RIFF", Text.Encoding.ASCII.GetString(wav, 0, 4))
-        Assert.Equal("WAVE", Text.Encoding.ASCII.GetString(wav, 8, 4))
-        ' 44100 samples of 16 bits a second: 0.5 s is 44100 bytes
-        Assert.InRange(BitConverter.ToInt32(wav, 40), 44100, 88200)
     End Sub
 End Class

@@ -101,6 +101,27 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub ResumedLessonSkipsTheAnsweredWordsButNotTheLast()
+        UseData(GC_STUDY_LEVEL_1, Words, TestWords)
+        ' Both words answered, the lesson left with Esc: it opens again on the last one.
+        WriteLog("1\1\c11.txt", "L1")
+        WriteLog("1\1\i11.txt", "L2")
+        Dim f As frmLearn = NewLearn("1")
+        Assert.Equal(1, f.intPoint)
+        Assert.Equal("ทำ", Ctl(f, "lbThai").Text)
+
+        WriteLog("1\ts1.txt", "1,1" & vbCrLf)
+        WriteLog("1\1\ti1.txt", "T1,T2")
+        WriteLog("1\1\tc2.txt", "T1,T2")
+        Dim t As frmLearnTest = NewLearnTest("2")
+        Assert.Equal("2/2", Ctl(t, "lbWordCnt").Text)
+        Assert.Equal("二", Ctl(t, "lbJp").Text)
+        t.Show()
+        Press(t, vbCr & vbCr)
+        Assert.Equal("1,6", Log("1\ts1.txt"))
+    End Sub
+
+    <Fact>
     Public Sub WrongAnswerNeedsThreeRightOnesBeforeEnterMovesOn()
         UseData(GC_STUDY_LEVEL_1, Words, TestWords)
         Dim f As frmLearn = NewLearn("1")
