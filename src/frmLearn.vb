@@ -386,7 +386,7 @@ Public Class frmLearn
             ' Once the last word is passed, the status is saved and the form closes. For example,
             ' with 20 words the form closes when intPoint is 19.
             If myAL.Count - 1 <= intPoint Then
-                Call registStstus()
+                Call registStatus()
                 Me.Close()
             Else
                 intPoint = intPoint + 1
@@ -785,7 +785,7 @@ Public Class frmLearn
     ''' 学習履歴を更新する
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub registStstus()
+    Public Sub registStatus()
         ' ３つ以上のカテゴリでレッスンが完了していた場合はステータスを更新しない
         If strLsnStus = "4" Or strLsnStus = "7" Or strLsnStus = "8" Then
             Exit Sub

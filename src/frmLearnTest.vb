@@ -715,7 +715,7 @@ Public Class frmLearnTest
 
         ' intPoint at the last index means the session is over.
         If myAL.Count - 1 <= intPoint Then
-            registStstus()
+            registStatus()
             '元の画面に戻る
             Me.Close()
         Else
@@ -731,7 +731,7 @@ Public Class frmLearnTest
 
     ''' <summary>
     ''' KeyPreview is set on the form, so keys reach this handler whichever control has focus.
-    ''' Escape closes the form without calling registStstus, but ti/tc lines already written stay on
+    ''' Escape closes the form without calling registStatus, but ti/tc lines already written stay on
     ''' disk.
     ''' </summary>
     Private Sub Form1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
@@ -905,7 +905,7 @@ Public Class frmLearnTest
         Dim strBaseLoc As String = GC_DIR_LOG_LEARN & strCategoryCode1 & "\" & strCategoryCode2
         Dim strLoc As String = strBaseLoc & "\ti" & strLesson & ".txt"
 
-        ' "4", "7" and "8" are the statuses registStstus stores after lesson 4. Once a category
+        ' "4", "7" and "8" are the statuses registStatus stores after lesson 4. Once a category
         ' reaches them, answers are no longer logged.
         If strLsnStus = "4" _
                 Or strLsnStus = "7" _
@@ -942,7 +942,7 @@ Public Class frmLearnTest
     ''' 学習状況を登録する
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub registStstus()
+    Public Sub registStatus()
 
         ' Same rule as the word writers: after lesson 4 the stored status is left as it is.
         If strLsnStus = "4" _

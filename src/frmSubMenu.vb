@@ -99,8 +99,8 @@ Public Class frmSubMenu
 
     '--- 大項目名設定プロシージャ ---
     Public Sub setStrCategoryCode(ByVal str As String)
-        ' This must be called before init. init, cntEachCategoryWord and registStstus all select
-        ' by this code, and registStstus also uses it in the progress file path.
+        ' This must be called before init. init, cntEachCategoryWord and registStatus all select
+        ' by this code, and registStatus also uses it in the progress file path.
         strCategoryCode = str
     End Sub
 
@@ -341,7 +341,7 @@ Public Class frmSubMenu
 
             If strCategoryCode = cat(0) Then
 
-                ' registStstus finds buttons only by these texts, using StartsWith, so any change
+                ' registStatus finds buttons only by these texts, using StartsWith, so any change
                 ' here must be matched there. "チェック" does not match "再チェック" because the test is on
                 ' the start of the text.
                 Dim studyButtonName As String = "スタート"
@@ -1221,7 +1221,7 @@ Public Class frmSubMenu
         cntEachCategoryWord(i)
 
         ' At this point the rows exist and carry their counts. cntEachCategoryWord had to follow
-        ' the loop because it appends to the label texts set there. registStstus comes last
+        ' the loop because it appends to the label texts set there. registStatus comes last
         ' because it finds buttons by the Text and Tag set there.
         Dim dic As New Hashtable
 
@@ -1249,7 +1249,7 @@ Public Class frmSubMenu
         End Using
 
         '--- 現在の登録状態設定メソッド呼び出し ---
-        registStstus()
+        registStatus()
 
         '--- ラベル設定 ---
         Me.lbSubCt.Text = dic.Item(strCategoryCode)
@@ -1414,7 +1414,7 @@ Public Class frmSubMenu
     '++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
     ' 現在の登録状態を設定
     '++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
-    Public Sub registStstus()
+    Public Sub registStatus()
 
         Dim dicLearned As New Hashtable
         ' The folder is GC_DIR_LOG_LEARN followed by the category code. The file name is "s", then
@@ -1521,7 +1521,7 @@ Public Class frmSubMenu
                                                 ' The new text keeps the original name at the start.
                                                 ' The StartsWith tests, both here and in the no-file
                                                 ' branch, therefore still recognise the button when
-                                                ' registStstus runs again after each lesson.
+                                                ' registStatus runs again after each lesson.
                                                 ctl2.Text = "スタート(完)"
                                                 ctl2.ForeColor = Color.Blue
                                                 ctl2.Enabled = True
@@ -1650,7 +1650,7 @@ Public Class frmSubMenu
 
                                                 ' Once a button reads "－", it no longer starts with
                                                 ' any of the four button names. No later call of
-                                                ' registStstus on this form instance changes its
+                                                ' registStatus on this form instance changes its
                                                 ' text or Enabled state, whatever progress value the
                                                 ' file holds by then.
                                                 ctl2.Text = "－"
@@ -1806,7 +1806,7 @@ Public Class frmSubMenu
         frmSub.Dispose()
         ' Progress is reread after the lesson closes, so the buttons reflect what the lesson
         ' recorded. It runs before Show, so the menu reappears already updated.
-        registStstus()
+        registStatus()
         Me.Show()
 
     End Sub

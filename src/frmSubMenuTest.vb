@@ -9,7 +9,7 @@ Public Class frmSubMenuTest
 
     ''' <summary>
     ''' Filled by init from ComFunc.GetCategory2List. Each item is a String array read as (0)
-    ''' category code, (1) subcategory code and (2) display name. registStstus walks this list as
+    ''' category code, (1) subcategory code and (2) display name. registStatus walks this list as
     ''' well, so a row gets no progress state until init has filled it.
     ''' </summary>
     Dim myAL As New ArrayList
@@ -476,7 +476,7 @@ Public Class frmSubMenuTest
                         btReChgAdd1.Left = btReChkAdd1.Right + lineDiv
                         btReChgAdd1.Top = topPls + (cntPls + 1) * rowDiv
                         btReChgAdd1.Text = btReChgName
-                        ' The Tag holds the subcategory code. registStstus finds a row's four
+                        ' The Tag holds the subcategory code. registStatus finds a row's four
                         ' buttons only through this Tag, so all four must share it, and two rows
                         ' with the same code would be updated together.
                         btStartAdd1.Tag = retVal(1)
@@ -1212,7 +1212,7 @@ Public Class frmSubMenuTest
         End Using
 
         ''画面表示項目に表示
-        registStstus()
+        registStatus()
         ' A code missing from the file makes the Hashtable return Nothing, which leaves the header
         ' label empty.
         lbSubCt.Text = setCategoryDict(strCategoryCode)
@@ -1223,7 +1223,7 @@ Public Class frmSubMenuTest
     Public Sub showFrm(ByVal strCat1 As String, ByVal strCat2 As String, ByVal strLss As String)
 
         ' Order: set values, init the lesson form, hide this form, then ShowDialog, which blocks
-        ' until the lesson closes. After that, registStstus rereads the log before Show, so the
+        ' until the lesson closes. After that, registStatus rereads the log before Show, so the
         ' menu reappears already showing the progress saved during the lesson. Every click makes a
         ' fresh lesson form.
         Dim frm As New frmLearnTest
@@ -1247,14 +1247,14 @@ Public Class frmSubMenuTest
         frm.Dispose()
 
         ''ステータス登録
-        registStstus()
+        registStatus()
 
         'メインフォーム再表示
         Me.Show()
 
     End Sub
     '学習履歴をもとに進度状況を判断し書き換え
-    Public Sub registStstus()
+    Public Sub registStatus()
 
         ' One log per category. For example, with strCategoryCode "3" the file is GC_DIR_LOG_LEARN
         ' + "3\ts3.txt".

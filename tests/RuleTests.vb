@@ -161,7 +161,7 @@ Public Class RuleTests
             f.setStrCategoryCode1("1")
             f.setStrCategoryCode2("1")
             f.setStrLesson(v(0))
-            f.registStstus()
+            f.registStatus()
             Assert.Equal(c & " 1," & v(3), c & " " & Log(statusFile))
             ' Once the status is 4, 7 or 8, answers are no longer logged.
             If v(2) <> "" AndAlso "478".Contains(v(2)) Then
