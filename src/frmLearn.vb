@@ -19,8 +19,8 @@ Public Class frmLearn
     ''' </summary>
     Private strKanaJp As String
     Private blCorrect As Boolean
-    Private intCorrectCnt As String
-    Private blInCorrect As String
+    Private intCorrectCnt As Integer
+    Private blInCorrect As Boolean
     Private blInitFinish As Boolean = False ' 初期表示が終了したか否か
 
 #Region "パラメータ化"
@@ -66,9 +66,9 @@ Public Class frmLearn
         tbJp.Text = ""
         tbComment.Text = ""
         intPoint = 0
-        intCorrectCnt = CStr(0)
+        intCorrectCnt = 0
         blCorrect = False
-        blInCorrect = CStr(True)
+        blInCorrect = True
         ' 表示設定
         Call setShowTHai()
         ' タブキーでテキストボックスにフォーカスされないようにする
@@ -81,7 +81,7 @@ Public Class frmLearn
         Call getLessonStatusFromFile()
         Call showWord()
 
-        lbWordCnt.Text = CStr(intPoint + 1).ToString & "/" & myAL.Count.ToString()
+        lbWordCnt.Text = (intPoint + 1).ToString & "/" & myAL.Count.ToString()
 
         ' 各設定より先にイベントを起こさせないため
         blInitFinish = True
@@ -205,16 +205,13 @@ Public Class frmLearn
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub getCategoryNameFromFile()
-        Dim h1 As New Hashtable
-        h1 = ComFunc.GetCategory1List()
+        Dim htCat1 As Hashtable = ComFunc.GetCategory1List()
 
-        Dim h2 As New ArrayList
-        h2 = ComFunc.GetCategory2List()
+        Dim alCat2 As ArrayList = ComFunc.GetCategory2List()
 
-        Dim h3 As New Hashtable
-        h3 = ComFunc.GetCategory2List(h2, strCategoryCode1)
+        Dim htCat2 As Hashtable = ComFunc.GetCategory2List(alCat2, strCategoryCode1)
 
-        lbCategory.Text = h1.Item(strCategoryCode1) + " - " + h3.Item(strCategoryCode2)
+        lbCategory.Text = htCat1.Item(strCategoryCode1) + " - " + htCat2.Item(strCategoryCode2)
     End Sub
 
     ''' <summary>
@@ -280,7 +277,7 @@ Public Class frmLearn
         Dim blJudgeFlg As Boolean = False
         Dim blHavingFlg As Boolean = False
         ' This is reset for each word, so the first Enter miss on the new word gets written.
-        blInCorrect = CStr(True)
+        blInCorrect = True
 
         ' When the stored status is not the one tied to this lesson, the word at intPoint is shown
         ' as it is and Exit Sub returns before the skipping loop. Lesson 1 accepts any non-empty
@@ -391,7 +388,7 @@ Public Class frmLearn
             Else
                 intPoint = intPoint + 1
                 Call showWord()
-                lbWordCnt.Text = CStr(intPoint + 1).ToString & "/" & myAL.Count.ToString()
+                lbWordCnt.Text = (intPoint + 1).ToString & "/" & myAL.Count.ToString()
             End If
         End If
 
@@ -403,7 +400,7 @@ Public Class frmLearn
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub Form1_KeyPress( _
+    Private Sub frmLearn_KeyPress( _
         ByVal sender As Object, _
         ByVal e As System.Windows.Forms.KeyPressEventArgs _
     ) Handles MyBase.KeyPress
@@ -421,13 +418,12 @@ Public Class frmLearn
                     ' 一度バツにしたら戻せない
                     blCorrect = True
 
-                    ' blInCorrect is a String holding "True" or "False", and If converts it to
-                    ' Boolean. The Enter miss is written only once per word, until showWord sets
-                    ' the flag back to "True".
+                    ' The Enter miss is written only once per word, until showWord sets the flag
+                    ' back to True.
                     If blInCorrect Then
                         ' 入力した間違えた単語をファイルに書き込む
                         Call writeInCorrectWordToFile()
-                        blInCorrect = CStr(False)
+                        blInCorrect = False
                     End If
                     Exit Select
                 End If
@@ -465,7 +461,7 @@ Public Class frmLearn
                 ' kanaChk is tried on the pending romaji in lbJpKana plus the new key, and only a
                 ' full table entry converts. For example "k" stays shown as "k", and the following
                 ' "a" makes "ka", which becomes か and is judged at once.
-                Dim strKanaTemp As Object = lbJpKana.Text
+                Dim strKanaTemp As String = lbJpKana.Text
                 If Me.kanaChk(strKanaTemp + (e.KeyChar).ToString()) = True Then
                     ' The answer is judged on the kana of this single entry alone, such as か or
                     ' きゃ, against the start of each candidate.
@@ -477,15 +473,15 @@ Public Class frmLearn
                         ' フォーカス単語を間違えたとしてから次の単語に行った時にも正解としないため
                         If blCorrect Then
                             ' intCorrectCnt　は最大２つ隣の単語までしかさかのぼらない
-                            If CDbl(intCorrectCnt) = 2 Then
+                            If intCorrectCnt = 2 Then
                                 blCorrect = False
-                                intCorrectCnt = CStr(0)
-                                blInCorrect = CStr(True)
+                                intCorrectCnt = 0
+                                blInCorrect = True
 
                                 ' 間違えた単語を書き込む
                                 Call writeInCorrectWordToFile()
                             Else
-                                intCorrectCnt = CStr(CDbl(intCorrectCnt) + 1)
+                                intCorrectCnt = intCorrectCnt + 1
                             End If
 
                         Else
@@ -502,7 +498,7 @@ Public Class frmLearn
                         ' 一度バツにしたら戻せない
                         blCorrect = True
                         If blInCorrect Then
-                            blInCorrect = CStr(False)
+                            blInCorrect = False
                         End If
                     End If
                 Else
@@ -899,8 +895,6 @@ Public Class frmLearn
             End If
         End If
 
-        ' ファイルの内容すべてを読み込み
-        Dim contents As String = My.Computer.FileSystem.ReadAllText(strLogFilePath)
         ' すべて書き込み（上書き）
         Dim blInit As Boolean = True
         ' The whole file is rewritten. The first entry overwrites and the rest append. Hashtable
