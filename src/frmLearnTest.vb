@@ -254,18 +254,16 @@ Public Class frmLearnTest
     ''' <remarks></remarks>
     Public Sub getCategoryNameFromFile()
 
-        Dim htCategory1 As New Hashtable
-        Dim htCategory2Lst As ArrayList
+        Dim htCategory1 As Hashtable
+        Dim alCategory2 As ArrayList
         Dim htCategory2 As Hashtable
 
         'カテゴリの一覧をファイルから取得
         htCategory1 = ComFunc.GetCategory1List()
-        htCategory2Lst = New ArrayList()
-        htCategory2Lst = ComFunc.GetCategory2List()
+        alCategory2 = ComFunc.GetCategory2List()
 
         '取得したリストから対象カテゴリ名を取得
-        htCategory2 = New Hashtable
-        htCategory2 = ComFunc.GetCategory2List(htCategory2Lst, strCategoryCode1)
+        htCategory2 = ComFunc.GetCategory2List(alCategory2, strCategoryCode1)
 
         'ラベルに設定
         lbCategory.Text = htCategory1(strCategoryCode1) + " - " + htCategory2(strCategoryCode2)
@@ -343,15 +341,14 @@ Public Class frmLearnTest
     Public Sub showWord()
 
         Dim currentRow As String()
-        Dim cur As Integer
-        Dim strIsWordLearned As Boolean
+        Dim blIsWordLearned As Boolean
         Dim blIsCorrectAnsOn As Boolean
         Dim arr() As Integer
         Dim Ths() As Label
         Dim Phons() As Label
         Dim Kanas() As Label
         Dim Oks() As Label
-        Dim Newtb() As TextBox
+        Dim Jps() As TextBox
         Dim rd As New Random
 
         'ラベルを非表示に
@@ -376,14 +373,14 @@ Public Class frmLearnTest
 
         '初期化
         blIsCorrectAnsOn = False
-        strIsWordLearned = False
+        blIsWordLearned = False
 
         'ラベルの配列作成
         ReDim Ths(3)
         ReDim Phons(3)
         ReDim Kanas(3)
         ReDim Oks(3)
-        ReDim Newtb(3)
+        ReDim Jps(3)
 
         ReDim arr(3)
         'ランダム配列取得
@@ -426,14 +423,12 @@ Public Class frmLearnTest
         Oks(arr(1)) = lbCorrect2
         Oks(arr(2)) = lbCorrect3
         Oks(arr(3)) = lbCorrect4
-        Newtb(arr(0)) = tbAnsJp1
-        Newtb(arr(1)) = tbAnsJp2
-        Newtb(arr(2)) = tbAnsJp3
-        Newtb(arr(3)) = tbAnsJp4
+        Jps(arr(0)) = tbAnsJp1
+        Jps(arr(1)) = tbAnsJp2
+        Jps(arr(2)) = tbAnsJp3
+        Jps(arr(3)) = tbAnsJp4
 
-        Dim al2 As New ArrayList
-
-        cur = 0
+        Dim alWrongChoices As ArrayList
 
         ' When the status check in a case passes, the word at intPoint is shown without the ti/tc
         ' skip below. Otherwise execution falls through to the loop.
@@ -443,33 +438,33 @@ Public Class frmLearnTest
                 If Not strLsnStus = "" Then
                     currentRow = myAL(intPoint)
                     lbJp.Text = currentRow(1)
-                    ' al2(0) to al2(2) are read unconditionally. At least three other rows in
-                    ' myALChois need the same column-2 value.
-                    al2 = getQuestion(currentRow(2))
+                    ' alWrongChoices(0) to alWrongChoices(2) are read unconditionally. At least
+                    ' three other rows in myALChois need the same column-2 value.
+                    alWrongChoices = getQuestion(currentRow(2))
 
                     Ths(0).Text = currentRow(5)
                     Phons(0).Text = currentRow(6)
                     Kanas(0).Text = currentRow(7)
                     Oks(0).Text = "○"
-                    Newtb(0).Text = currentRow(1)
+                    Jps(0).Text = currentRow(1)
 
-                    Ths(1).Text = al2(0)(5)
-                    Phons(1).Text = al2(0)(6)
-                    Kanas(1).Text = al2(0)(7)
+                    Ths(1).Text = alWrongChoices(0)(5)
+                    Phons(1).Text = alWrongChoices(0)(6)
+                    Kanas(1).Text = alWrongChoices(0)(7)
                     Oks(1).Text = "×"
-                    Newtb(1).Text = al2(0)(1)
+                    Jps(1).Text = alWrongChoices(0)(1)
 
-                    Ths(2).Text = al2(1)(5)
-                    Phons(2).Text = al2(1)(6)
-                    Kanas(2).Text = al2(1)(7)
+                    Ths(2).Text = alWrongChoices(1)(5)
+                    Phons(2).Text = alWrongChoices(1)(6)
+                    Kanas(2).Text = alWrongChoices(1)(7)
                     Oks(2).Text = "×"
-                    Newtb(2).Text = al2(1)(1)
+                    Jps(2).Text = alWrongChoices(1)(1)
 
-                    Ths(3).Text = al2(2)(5)
-                    Phons(3).Text = al2(2)(6)
-                    Kanas(3).Text = al2(2)(7)
+                    Ths(3).Text = alWrongChoices(2)(5)
+                    Phons(3).Text = alWrongChoices(2)(6)
+                    Kanas(3).Text = alWrongChoices(2)(7)
                     Oks(3).Text = "×"
-                    Newtb(3).Text = al2(2)(1)
+                    Jps(3).Text = alWrongChoices(2)(1)
 
                     blIsCorrectAnsOn = True
 
@@ -482,31 +477,31 @@ Public Class frmLearnTest
                 If Not strLsnStus = "1" Then
                     currentRow = myAL(intPoint)
                     lbJp.Text = currentRow(1)
-                    al2 = getQuestion(currentRow(2))
+                    alWrongChoices = getQuestion(currentRow(2))
 
                     Ths(0).Text = currentRow(5)
                     Phons(0).Text = currentRow(6)
                     Kanas(0).Text = currentRow(7)
                     Oks(0).Text = "○"
-                    Newtb(0).Text = currentRow(1)
+                    Jps(0).Text = currentRow(1)
 
-                    Ths(1).Text = al2(0)(5)
-                    Phons(1).Text = al2(0)(6)
-                    Kanas(1).Text = al2(0)(7)
+                    Ths(1).Text = alWrongChoices(0)(5)
+                    Phons(1).Text = alWrongChoices(0)(6)
+                    Kanas(1).Text = alWrongChoices(0)(7)
                     Oks(1).Text = "×"
-                    Newtb(1).Text = al2(0)(1)
+                    Jps(1).Text = alWrongChoices(0)(1)
 
-                    Ths(2).Text = al2(1)(5)
-                    Phons(2).Text = al2(1)(6)
-                    Kanas(2).Text = al2(1)(7)
+                    Ths(2).Text = alWrongChoices(1)(5)
+                    Phons(2).Text = alWrongChoices(1)(6)
+                    Kanas(2).Text = alWrongChoices(1)(7)
                     Oks(2).Text = "×"
-                    Newtb(2).Text = al2(1)(1)
+                    Jps(2).Text = alWrongChoices(1)(1)
 
-                    Ths(3).Text = al2(2)(5)
-                    Phons(3).Text = al2(2)(6)
-                    Kanas(3).Text = al2(2)(7)
+                    Ths(3).Text = alWrongChoices(2)(5)
+                    Phons(3).Text = alWrongChoices(2)(6)
+                    Kanas(3).Text = alWrongChoices(2)(7)
                     Oks(3).Text = "×"
-                    Newtb(3).Text = al2(2)(1)
+                    Jps(3).Text = alWrongChoices(2)(1)
 
                     blIsCorrectAnsOn = True
 
@@ -518,31 +513,31 @@ Public Class frmLearnTest
                 If Not strLsnStus = "2" Then
                     currentRow = myAL(intPoint)
                     lbJp.Text = currentRow(1)
-                    al2 = getQuestion(currentRow(2))
+                    alWrongChoices = getQuestion(currentRow(2))
 
                     Ths(0).Text = currentRow(5)
                     Phons(0).Text = currentRow(6)
                     Kanas(0).Text = currentRow(7)
                     Oks(0).Text = "○"
-                    Newtb(0).Text = currentRow(1)
+                    Jps(0).Text = currentRow(1)
 
-                    Ths(1).Text = al2(0)(5)
-                    Phons(1).Text = al2(0)(6)
-                    Kanas(1).Text = al2(0)(7)
+                    Ths(1).Text = alWrongChoices(0)(5)
+                    Phons(1).Text = alWrongChoices(0)(6)
+                    Kanas(1).Text = alWrongChoices(0)(7)
                     Oks(1).Text = "×"
-                    Newtb(1).Text = al2(0)(1)
+                    Jps(1).Text = alWrongChoices(0)(1)
 
-                    Ths(2).Text = al2(1)(5)
-                    Phons(2).Text = al2(1)(6)
-                    Kanas(2).Text = al2(1)(7)
+                    Ths(2).Text = alWrongChoices(1)(5)
+                    Phons(2).Text = alWrongChoices(1)(6)
+                    Kanas(2).Text = alWrongChoices(1)(7)
                     Oks(2).Text = "×"
-                    Newtb(2).Text = al2(1)(1)
+                    Jps(2).Text = alWrongChoices(1)(1)
 
-                    Ths(3).Text = al2(2)(5)
-                    Phons(3).Text = al2(2)(6)
-                    Kanas(3).Text = al2(2)(7)
+                    Ths(3).Text = alWrongChoices(2)(5)
+                    Phons(3).Text = alWrongChoices(2)(6)
+                    Kanas(3).Text = alWrongChoices(2)(7)
                     Oks(3).Text = "×"
-                    Newtb(3).Text = al2(2)(1)
+                    Jps(3).Text = alWrongChoices(2)(1)
 
                     blIsCorrectAnsOn = True
 
@@ -557,31 +552,31 @@ Public Class frmLearnTest
                     Or strLsnStus = "6") Then
                     currentRow = myAL(intPoint)
                     lbJp.Text = currentRow(1)
-                    al2 = getQuestion(currentRow(2))
+                    alWrongChoices = getQuestion(currentRow(2))
 
                     Ths(0).Text = currentRow(5)
                     Phons(0).Text = currentRow(6)
                     Kanas(0).Text = currentRow(7)
                     Oks(0).Text = "○"
-                    Newtb(0).Text = currentRow(1)
+                    Jps(0).Text = currentRow(1)
 
-                    Ths(1).Text = al2(0)(5)
-                    Phons(1).Text = al2(0)(6)
-                    Kanas(1).Text = al2(0)(7)
+                    Ths(1).Text = alWrongChoices(0)(5)
+                    Phons(1).Text = alWrongChoices(0)(6)
+                    Kanas(1).Text = alWrongChoices(0)(7)
                     Oks(1).Text = "×"
-                    Newtb(1).Text = al2(0)(1)
+                    Jps(1).Text = alWrongChoices(0)(1)
 
-                    Ths(2).Text = al2(1)(5)
-                    Phons(2).Text = al2(1)(6)
-                    Kanas(2).Text = al2(1)(7)
+                    Ths(2).Text = alWrongChoices(1)(5)
+                    Phons(2).Text = alWrongChoices(1)(6)
+                    Kanas(2).Text = alWrongChoices(1)(7)
                     Oks(2).Text = "×"
-                    Newtb(2).Text = al2(1)(1)
+                    Jps(2).Text = alWrongChoices(1)(1)
 
-                    Ths(3).Text = al2(2)(5)
-                    Phons(3).Text = al2(2)(6)
-                    Kanas(3).Text = al2(2)(7)
+                    Ths(3).Text = alWrongChoices(2)(5)
+                    Phons(3).Text = alWrongChoices(2)(6)
+                    Kanas(3).Text = alWrongChoices(2)(7)
                     Oks(3).Text = "×"
-                    Newtb(3).Text = al2(2)(1)
+                    Jps(3).Text = alWrongChoices(2)(1)
 
                     blIsCorrectAnsOn = True
 
@@ -593,23 +588,23 @@ Public Class frmLearnTest
         While Not (blIsCorrectAnsOn And intPoint <= myAL.Count)
 
             '初期化
-            strIsWordLearned = False
+            blIsWordLearned = False
 
             'まず表示対象の単語を取得
             currentRow = myAL(intPoint)
 
             'その単語が既に確認済みかチェック
             If Array.IndexOf(strCurLearnWordCodeTc, currentRow(0)) >= 0 Then
-                strIsWordLearned = True
+                blIsWordLearned = True
             End If
             If Array.IndexOf(strCurLearnWordCodeTi, currentRow(0)) >= 0 Then
-                strIsWordLearned = True
+                blIsWordLearned = True
             End If
 
             '既に確認済みの単語は飛ばす
             ' The last word is never skipped, so a session whose words are all answered shows it
             ' again and can be finished.
-            If strIsWordLearned And intPoint < myAL.Count - 1 Then
+            If blIsWordLearned And intPoint < myAL.Count - 1 Then
 
                 ' lbWordCnt is updated by the callers after showWord returns, so the skipped words
                 ' show in the counter.
@@ -619,7 +614,7 @@ Public Class frmLearnTest
 
                 lbJp.Text = currentRow(1)
 
-                al2 = getQuestion(currentRow(2))
+                alWrongChoices = getQuestion(currentRow(2))
 
                 'ラベルに設定
                 Ths(0).Text = currentRow(5)
@@ -627,23 +622,23 @@ Public Class frmLearnTest
                 Kanas(0).Text = currentRow(7)
                 Oks(0).Text = "○"
 
-                Ths(1).Text = al2(0)(5)
-                Phons(1).Text = al2(0)(6)
-                Kanas(1).Text = al2(0)(7)
+                Ths(1).Text = alWrongChoices(0)(5)
+                Phons(1).Text = alWrongChoices(0)(6)
+                Kanas(1).Text = alWrongChoices(0)(7)
                 Oks(1).Text = "×"
-                Newtb(1).Text = al2(0)(1)
+                Jps(1).Text = alWrongChoices(0)(1)
 
-                Ths(2).Text = al2(1)(5)
-                Phons(2).Text = al2(1)(6)
-                Kanas(2).Text = al2(1)(7)
+                Ths(2).Text = alWrongChoices(1)(5)
+                Phons(2).Text = alWrongChoices(1)(6)
+                Kanas(2).Text = alWrongChoices(1)(7)
                 Oks(2).Text = "×"
-                Newtb(2).Text = al2(1)(1)
+                Jps(2).Text = alWrongChoices(1)(1)
 
-                Ths(3).Text = al2(2)(5)
-                Phons(3).Text = al2(2)(6)
-                Kanas(3).Text = al2(2)(7)
+                Ths(3).Text = alWrongChoices(2)(5)
+                Phons(3).Text = alWrongChoices(2)(6)
+                Kanas(3).Text = alWrongChoices(2)(7)
                 Oks(3).Text = "×"
-                Newtb(3).Text = al2(2)(1)
+                Jps(3).Text = alWrongChoices(2)(1)
 
                 blIsCorrectAnsOn = True
 
@@ -734,7 +729,7 @@ Public Class frmLearnTest
     ''' Escape closes the form without calling registStatus, but ti/tc lines already written stay on
     ''' disk.
     ''' </summary>
-    Private Sub Form1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmLearnTest_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
 
         'エンターキーが押された場合
         If e.KeyChar = Chr(13) Then
@@ -773,10 +768,10 @@ Public Class frmLearnTest
 
         Else
 
-            Dim YouStr As String = "1234"
+            Dim strNumText As String = "1234"
 
             '数字判定
-            If Not YouStr.Contains(e.KeyChar.ToString()) = True Then
+            If Not strNumText.Contains(e.KeyChar.ToString()) = True Then
                 Exit Sub
             End If
 
@@ -1071,9 +1066,6 @@ Public Class frmLearnTest
             End If
 
         End If
-
-        'ファイルを取得
-        Dim SampleText As String = My.Computer.FileSystem.ReadAllText(strLoc)
 
         '取得したデータを書き込んでいく
         Dim flFirst As Boolean = True
