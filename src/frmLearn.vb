@@ -154,19 +154,19 @@ Public Class frmLearn
                     'CSVファイル一行分を、フィールドの配列として読み込む
                     fields = MyReader.ReadFields()
                     ' 次の２項目が一致する場合
-                    If fields(CInt("7")) = strCategoryCode1 And fields(CInt("8")) = strCategoryCode2 Then
+                    If fields(GC_WORD_CAT1) = strCategoryCode1 And fields(GC_WORD_CAT2) = strCategoryCode2 Then
                         ' 学習回数を表すレベルが 1 の場合
                         Select Case GC_STUDY_LEVEL
                             ' Level "1" also requires field 10 to equal the level, while level "2"
                             ' takes every row of the category. Any other level adds no rows.
                             Case "1"
                                 ' ファイルに存在した学習回数を表す値と検索項目が一致する場合は
-                                If fields(CInt("10")) = GC_STUDY_LEVEL Then
+                                If fields(GC_WORD_LEVEL) = GC_STUDY_LEVEL Then
                                     ' 閲覧回数が 2 or 3 の場合
                                     If strLesson = "2" Or strLesson = "3" Then
                                         ' In lessons 2 and 3, only words found in the previous
                                         ' lesson's incorrect log are kept.
-                                        If System.Array.IndexOf(strLogWordsCodeAC, fields(CInt("0"))) >= 0 Then
+                                        If System.Array.IndexOf(strLogWordsCodeAC, fields(GC_WORD_CODE)) >= 0 Then
                                             ' 表示データに追加
                                             myAL.Add(fields)
                                         End If
@@ -179,7 +179,7 @@ Public Class frmLearn
                                 ' ファイルに存在した学習回数を表す値と検索項目が一致する場合は
                                 ' 閲覧回数が 2 or 3 の場合
                                 If strLesson = "2" Or strLesson = "3" Then
-                                    If System.Array.IndexOf(strLogWordsCodeAC, fields(CInt("0"))) >= 0 Then
+                                    If System.Array.IndexOf(strLogWordsCodeAC, fields(GC_WORD_CODE)) >= 0 Then
                                         ' 表示データに追加
                                         myAL.Add(fields)
                                     End If
@@ -410,9 +410,9 @@ Public Class frmLearn
             Case Microsoft.VisualBasic.ChrW(13)
                 ' Enterキー
                 If lbJpKana.Text = "" Then
-                    ' The late-bound index "4" is converted to the integer 4, so this reads field
-                    ' 4 of the row as a String(). This needs Option Strict Off.
-                    tbJp.Text = CStr(myAL(intPoint)("4"))
+                    ' myAL holds its rows as Object, so they are indexed by late binding, which
+                    ' needs Option Strict Off.
+                    tbJp.Text = myAL(intPoint)(GC_WORD_JP)
                     lbJpKana.Text = getKanaFirst()
                     lbJudge.Text = "×"
                     ' 一度バツにしたら戻せない
@@ -467,8 +467,8 @@ Public Class frmLearn
                     ' きゃ, against the start of each candidate.
                     If kanaMaching(strKana) = True Then
                         lbJpKana.Text = strKanaJp
-                        tbJp.Text = CStr(myAL(intPoint)("4"))
-                        tbComment.Text = CStr(myAL(intPoint)("6"))
+                        tbJp.Text = myAL(intPoint)(GC_WORD_JP)
+                        tbComment.Text = myAL(intPoint)(GC_WORD_COMMENT)
                         lbJudge.Text = "○"
                         ' フォーカス単語を間違えたとしてから次の単語に行った時にも正解としないため
                         If blCorrect Then
@@ -492,8 +492,8 @@ Public Class frmLearn
 
                     Else
                         lbJpKana.Text = strKana
-                        tbJp.Text = CStr(myAL(intPoint)("4"))
-                        tbComment.Text = CStr(myAL(intPoint)("6"))
+                        tbJp.Text = myAL(intPoint)(GC_WORD_JP)
+                        tbComment.Text = myAL(intPoint)(GC_WORD_COMMENT)
                         lbJudge.Text = "×"
                         ' 一度バツにしたら戻せない
                         blCorrect = True
@@ -753,7 +753,7 @@ Public Class frmLearn
             Exit Sub
         End If
 
-        ComFunc.writeWordToFile(strFilePath, strLogWordsPath, myAL, intPoint, CStr(myAL(intPoint)("0")))
+        ComFunc.writeWordToFile(strFilePath, strLogWordsPath, myAL, intPoint, myAL(intPoint)(GC_WORD_CODE))
 
         Exit Sub
     End Sub
@@ -772,7 +772,7 @@ Public Class frmLearn
             Exit Sub
         End If
 
-        ComFunc.writeWordToFile(strFilePath, strLogWordsPathC, myAL, intPoint, CStr(myAL(intPoint)("0")))
+        ComFunc.writeWordToFile(strFilePath, strLogWordsPathC, myAL, intPoint, myAL(intPoint)(GC_WORD_CODE))
 
         Exit Sub
     End Sub

@@ -667,10 +667,10 @@ Public Class frmLearnTest
         Dim currentRow As String()
 
         For Each currentRow In myALChois
-            ' Option Strict is off, so the string indexes "2" and "0" are converted by late
-            ' binding and read columns 2 and 0.
-            If currentRow(2) = myAL(intPoint)("2") Then
-                If Not currentRow(0) = myAL(intPoint)("0") Then
+            ' Option Strict is off, so the rows of myAL, held as Object, are indexed by late
+            ' binding.
+            If currentRow(GC_WORD_TEST_GP) = myAL(intPoint)(GC_WORD_TEST_GP) Then
+                If Not currentRow(GC_WORD_TEST_CODE) = myAL(intPoint)(GC_WORD_TEST_CODE) Then
                     strAnswers.Add(currentRow)
                 End If
             End If
@@ -908,7 +908,7 @@ Public Class frmLearnTest
             Exit Sub
         Else
             '単語をファイルに書き込む
-            ComFunc.writeWordToFile(strBaseLoc, strLoc, myAL, intPoint, myAL(intPoint)("0"))
+            ComFunc.writeWordToFile(strBaseLoc, strLoc, myAL, intPoint, myAL(intPoint)(GC_WORD_TEST_CODE))
         End If
 
     End Sub
@@ -928,7 +928,7 @@ Public Class frmLearnTest
             Exit Sub
         Else
             '単語をファイルに書き込む
-            ComFunc.writeWordToFile(strBaseLoc, strLoc, myAL, intPoint, myAL(intPoint)("0"))
+            ComFunc.writeWordToFile(strBaseLoc, strLoc, myAL, intPoint, myAL(intPoint)(GC_WORD_TEST_CODE))
         End If
 
     End Sub

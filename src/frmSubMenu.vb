@@ -1284,7 +1284,7 @@ Public Class frmSubMenu
                     cols = sr.ReadFields()
 
                     '--- カテゴリーコードが一致 ---
-                    If cols(CInt("7")) = strCategoryCode Then
+                    If cols(comConst.GC_WORD_CAT1) = strCategoryCode Then
 
                         '--- 級ステータス設定 ---
                         Select Case comConst.GC_STUDY_LEVEL
@@ -1295,12 +1295,12 @@ Public Class frmSubMenu
                             Case "1"
 
                                 '--- 級ステータス一致 ---
-                                If cols(CInt("10")) = comConst.GC_STUDY_LEVEL Then intCntSub(cols(CInt("8")) - 1) += 1
+                                If cols(comConst.GC_WORD_LEVEL) = comConst.GC_STUDY_LEVEL Then intCntSub(cols(comConst.GC_WORD_CAT2) - 1) += 1
 
                             Case "2"
 
                                 '--- 級ステータス一致 ---
-                                If cols(CInt("10")) = comConst.GC_STUDY_LEVEL Then intCntSub(cols(CInt("8")) - 1) += 1
+                                If cols(comConst.GC_WORD_LEVEL) = comConst.GC_STUDY_LEVEL Then intCntSub(cols(comConst.GC_WORD_CAT2) - 1) += 1
 
                         End Select
 

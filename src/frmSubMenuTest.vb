@@ -1579,7 +1579,7 @@ Public Class frmSubMenuTest
                     currentRow = MyReader.ReadFields()
 
                     '大カテゴリーコードがあっているか？
-                    If currentRow("3") = strCategoryCode Then
+                    If currentRow(ComConst.GC_WORD_TEST_CAT1) = strCategoryCode Then
                         ' Word file columns: 3 is the category code, 4 the subcategory number
                         ' counted from 1, and 9 the word's level. GC_STUDY_LEVEL "1" counts only
                         ' level "1" words, "2" counts every word of the category, and any other
@@ -1587,18 +1587,16 @@ Public Class frmSubMenuTest
                         ' the number of words in the file, not the number still unstarted.
                         Select Case ComConst.GC_STUDY_LEVEL
                             Case "1"
-                                ' The string indexes "3", "4" and "9" are turned into integers
-                                ' under late binding, so they work as 3, 4 and 9.
-                                If currentRow("9") = ComConst.GC_STUDY_LEVEL Then
+                                If currentRow(ComConst.GC_WORD_TEST_LEVEL) = ComConst.GC_STUDY_LEVEL Then
                                     ' Counts go by subcategory number, not by list order: number 2
                                     ' adds to the second counter, whatever name the second row
                                     ' shows. A number below 1 or above intCnt + 1, or a
                                     ' non-numeric one, throws an exception that this Catch does
                                     ' not handle.
-                                    wCnt(currentRow("4") - 1) += 1
+                                    wCnt(currentRow(ComConst.GC_WORD_TEST_CAT2) - 1) += 1
                                 End If
                             Case "2"
-                                wCnt(currentRow("4") - 1) += 1
+                                wCnt(currentRow(ComConst.GC_WORD_TEST_CAT2) - 1) += 1
                         End Select
 
 
