@@ -94,7 +94,7 @@ Public Class frmLearn
     Public Sub setShowTHai()
         ' "1" means shown and any other value hides the item. The handlers below store "2" for
         ' hidden.
-        If GC_SHOW_THAI = "1" Then
+        If GC_SHOW_THAI = GC_FLG_SHOW Then
             cbShowThai.Checked = True
             lbThai.Visible = True
         Else
@@ -102,7 +102,7 @@ Public Class frmLearn
             lbThai.Visible = False
         End If
 
-        If GC_SHOW_PHON = "1" Then
+        If GC_SHOW_PHON = GC_FLG_SHOW Then
             cbShowPhon.Checked = True
             lbPhonetic.Visible = True
         Else
@@ -110,7 +110,7 @@ Public Class frmLearn
             lbPhonetic.Visible = False
         End If
 
-        If GC_SHOW_THAI_KANA = "1" Then
+        If GC_SHOW_THAI_KANA = GC_FLG_SHOW Then
             cbShowThaiKana.Checked = True
             lbThaiKana.Visible = True
         Else
@@ -159,7 +159,7 @@ Public Class frmLearn
                         Select Case GC_STUDY_LEVEL
                             ' Level "1" also requires field 10 to equal the level, while level "2"
                             ' takes every row of the category. Any other level adds no rows.
-                            Case "1"
+                            Case GC_STUDY_LEVEL_1
                                 ' ファイルに存在した学習回数を表す値と検索項目が一致する場合は
                                 If fields(GC_WORD_LEVEL) = GC_STUDY_LEVEL Then
                                     ' 閲覧回数が 2 or 3 の場合
@@ -175,7 +175,7 @@ Public Class frmLearn
                                         myAL.Add(fields)
                                     End If
                                 End If
-                            Case "2"
+                            Case GC_STUDY_LEVEL_2
                                 ' ファイルに存在した学習回数を表す値と検索項目が一致する場合は
                                 ' 閲覧回数が 2 or 3 の場合
                                 If strLesson = "2" Or strLesson = "3" Then
@@ -298,7 +298,7 @@ Public Class frmLearn
                 End If
             Case "2"
                 ' ライトの番号の付いていない単語を１回は閲覧している場合は採用する
-                If strLsnStus <> "1" Then
+                If strLsnStus <> GC_LESSON_STUS_START Then
                     fields = CType(myAL(intPoint), String())
                     lbThai.Text = fields(1)
                     lbPhonetic.Text = fields(2)
@@ -308,7 +308,7 @@ Public Class frmLearn
                 End If
             Case "3"
                 ' ライトの番号の付いていない単語を２回は閲覧している場合は採用する
-                If strLsnStus <> "2" Then
+                If strLsnStus <> GC_LESSON_STUS_CHK Then
                     fields = CType(myAL(intPoint), String())
                     lbThai.Text = fields(1)
                     lbPhonetic.Text = fields(2)
@@ -318,7 +318,9 @@ Public Class frmLearn
                 End If
             Case "4"
                 ' ＋が４つ以上のライトがついた単語の場合
-                If strLsnStus <> "3" And strLsnStus <> "5" And strLsnStus <> "6" Then
+                If strLsnStus <> GC_LESSON_STUS_RECHK _
+                        And strLsnStus <> GC_LESSON_STUS_START_COMPLETE _
+                        And strLsnStus <> GC_LESSON_STUS_CHK_COMPLETE Then
                     fields = CType(myAL(intPoint), String())
                     lbThai.Text = fields(1)
                     lbPhonetic.Text = fields(2)
@@ -748,7 +750,9 @@ Public Class frmLearn
         strLogWordsPath = strFilePath + "\i" + GC_STUDY_LEVEL + strLesson + ".txt"
 
         ' When the status is 4, 7 or 8, no word is logged for this category.
-        If strLsnStus = "4" Or strLsnStus = "7" Or strLsnStus = "8" Then
+        If strLsnStus = GC_LESSON_STUS_RECHG _
+                Or strLsnStus = GC_LESSON_STUS_RECHG_START_COMPLETE _
+                Or strLsnStus = GC_LESSON_STUS_RECHG_CHK_COMPLETE Then
             ' ４つ以上のライトを獲得している場合何もしない
             Exit Sub
         End If
@@ -767,7 +771,9 @@ Public Class frmLearn
         strFilePath = GC_DIR_LOG_LEARN + strCategoryCode1 + "\" + strCategoryCode2
         strLogWordsPathC = strFilePath + "\c" + GC_STUDY_LEVEL + strLesson + ".txt"
 
-        If strLsnStus = "4" Or strLsnStus = "7" Or strLsnStus = "8" Then
+        If strLsnStus = GC_LESSON_STUS_RECHG _
+                Or strLsnStus = GC_LESSON_STUS_RECHG_START_COMPLETE _
+                Or strLsnStus = GC_LESSON_STUS_RECHG_CHK_COMPLETE Then
             ' ４つ以上のライトを獲得している場合何もしない
             Exit Sub
         End If
@@ -783,7 +789,9 @@ Public Class frmLearn
     ''' <remarks></remarks>
     Public Sub registStatus()
         ' ３つ以上のカテゴリでレッスンが完了していた場合はステータスを更新しない
-        If strLsnStus = "4" Or strLsnStus = "7" Or strLsnStus = "8" Then
+        If strLsnStus = GC_LESSON_STUS_RECHG _
+                Or strLsnStus = GC_LESSON_STUS_RECHG_START_COMPLETE _
+                Or strLsnStus = GC_LESSON_STUS_RECHG_CHK_COMPLETE Then
             Exit Sub
         End If
 
@@ -837,18 +845,18 @@ Public Class frmLearn
             If strLesson = "1" Then
                 ' 閲覧していない単語がない場合は 5 で完了
                 If My.Computer.FileSystem.FileExists(logLsnFile) = False Then
-                    log_data(strCategoryCode2) = "5"
+                    log_data(strCategoryCode2) = GC_LESSON_STUS_START_COMPLETE
                 Else
                     ' 閲覧していな単語がある場合
-                    log_data(strCategoryCode2) = "1"
+                    log_data(strCategoryCode2) = GC_LESSON_STUS_START
                 End If
             End If
 
             If strLesson = "2" Then
                 If My.Computer.FileSystem.FileExists(logLsnFile) = False Then
-                    log_data(strCategoryCode2) = "6"
+                    log_data(strCategoryCode2) = GC_LESSON_STUS_CHK_COMPLETE
                 Else
-                    log_data(strCategoryCode2) = "2"
+                    log_data(strCategoryCode2) = GC_LESSON_STUS_CHK
                 End If
             End If
 
@@ -857,10 +865,10 @@ Public Class frmLearn
             End If
 
             If strLesson = "4" Then
-                If log_data(strCategoryCode2) = "5" Then
-                    log_data(strCategoryCode2) = "7"
-                ElseIf log_data(strCategoryCode2) = "6" Then
-                    log_data(strCategoryCode2) = "8"
+                If log_data(strCategoryCode2) = GC_LESSON_STUS_START_COMPLETE Then
+                    log_data(strCategoryCode2) = GC_LESSON_STUS_RECHG_START_COMPLETE
+                ElseIf log_data(strCategoryCode2) = GC_LESSON_STUS_CHK_COMPLETE Then
+                    log_data(strCategoryCode2) = GC_LESSON_STUS_RECHG_CHK_COMPLETE
                 Else
                     log_data(strCategoryCode2) = strLesson
                 End If
@@ -874,7 +882,7 @@ Public Class frmLearn
 
             If strLesson = "1" Then
                 If My.Computer.FileSystem.FileExists(strLogWordsPath) = False Then
-                    log_data.Add(strCategoryCode2, "5")
+                    log_data.Add(strCategoryCode2, GC_LESSON_STUS_START_COMPLETE)
                 Else
                     log_data.Add(strCategoryCode2, strLesson)
                 End If
@@ -882,7 +890,7 @@ Public Class frmLearn
 
             If strLesson = "2" Then
                 If My.Computer.FileSystem.FileExists(strLogWordsPath) = False Then
-                    log_data.Add(strCategoryCode2, "6")
+                    log_data.Add(strCategoryCode2, GC_LESSON_STUS_CHK_COMPLETE)
                 Else
                     log_data.Add(strCategoryCode2, strLesson)
                 End If
@@ -923,10 +931,10 @@ Public Class frmLearn
         ' setShowTHai.
         If blInitFinish Then
             If cbShowThai.Checked Then
-                GC_SHOW_THAI = "1"
+                GC_SHOW_THAI = GC_FLG_SHOW
                 lbThai.Visible = True
             Else
-                GC_SHOW_THAI = "2"
+                GC_SHOW_THAI = GC_FLG_NO_SHOW
                 lbThai.Visible = False
             End If
         End If
@@ -935,10 +943,10 @@ Public Class frmLearn
     Private Sub cbShowPhon_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbShowPhon.CheckedChanged
         If blInitFinish Then
             If cbShowPhon.Checked Then
-                GC_SHOW_PHON = "1"
+                GC_SHOW_PHON = GC_FLG_SHOW
                 lbPhonetic.Visible = True
             Else
-                GC_SHOW_PHON = "2"
+                GC_SHOW_PHON = GC_FLG_NO_SHOW
                 lbPhonetic.Visible = False
             End If
         End If
@@ -947,10 +955,10 @@ Public Class frmLearn
     Private Sub cbShowThaiKana_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbShowThaiKana.CheckedChanged
         If blInitFinish Then
             If cbShowThaiKana.Checked Then
-                GC_SHOW_THAI_KANA = "1"
+                GC_SHOW_THAI_KANA = GC_FLG_SHOW
                 lbThaiKana.Visible = True
             Else
-                GC_SHOW_THAI_KANA = "2"
+                GC_SHOW_THAI_KANA = GC_FLG_NO_SHOW
                 lbThaiKana.Visible = False
             End If
         End If

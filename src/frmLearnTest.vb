@@ -126,7 +126,7 @@ Public Class frmLearnTest
     Public Sub setShowTHai()
 
         'タイ語表示設定
-        If GC_SHOW_THAI = "1" Then
+        If GC_SHOW_THAI = GC_FLG_SHOW Then
             cbShowThai.Checked = True
             lbAnsThai1.Visible = True
             lbAnsThai2.Visible = True
@@ -141,7 +141,7 @@ Public Class frmLearnTest
         End If
 
         '発音記号表示設定
-        If GC_SHOW_PHON = "1" Then
+        If GC_SHOW_PHON = GC_FLG_SHOW Then
             cbShowPhon.Checked = True
             lbAnsPhon1.Visible = True
             lbAnsPhon2.Visible = True
@@ -156,7 +156,7 @@ Public Class frmLearnTest
         End If
 
         'カナ表記表示設定
-        If GC_SHOW_THAI_KANA = "1" Then
+        If GC_SHOW_THAI_KANA = GC_FLG_SHOW Then
             cbShowThaiKana.Checked = True
             lbAnsKana1.Visible = True
             lbAnsKana2.Visible = True
@@ -474,7 +474,7 @@ Public Class frmLearnTest
 
             Case "2"
                 ' Lesson 2 skips already-answered words only when the status is "1".
-                If Not strLsnStus = "1" Then
+                If Not strLsnStus = GC_LESSON_STUS_START Then
                     currentRow = myAL(intPoint)
                     lbJp.Text = currentRow(1)
                     alWrongChoices = getQuestion(currentRow(2))
@@ -510,7 +510,7 @@ Public Class frmLearnTest
                 End If
 
             Case "3"
-                If Not strLsnStus = "2" Then
+                If Not strLsnStus = GC_LESSON_STUS_CHK Then
                     currentRow = myAL(intPoint)
                     lbJp.Text = currentRow(1)
                     alWrongChoices = getQuestion(currentRow(2))
@@ -547,9 +547,9 @@ Public Class frmLearnTest
 
             Case "4"
                 ' Lesson 4 skips already-answered words when the status is "3", "5" or "6".
-                If Not (strLsnStus = "3" _
-                    Or strLsnStus = "5" _
-                    Or strLsnStus = "6") Then
+                If Not (strLsnStus = GC_LESSON_STUS_RECHK _
+                    Or strLsnStus = GC_LESSON_STUS_START_COMPLETE _
+                    Or strLsnStus = GC_LESSON_STUS_CHK_COMPLETE) Then
                     currentRow = myAL(intPoint)
                     lbJp.Text = currentRow(1)
                     alWrongChoices = getQuestion(currentRow(2))
@@ -902,9 +902,9 @@ Public Class frmLearnTest
 
         ' "4", "7" and "8" are the statuses registStatus stores after lesson 4. Once a category
         ' reaches them, answers are no longer logged.
-        If strLsnStus = "4" _
-                Or strLsnStus = "7" _
-                Or strLsnStus = "8" Then
+        If strLsnStus = GC_LESSON_STUS_RECHG _
+                Or strLsnStus = GC_LESSON_STUS_RECHG_START_COMPLETE _
+                Or strLsnStus = GC_LESSON_STUS_RECHG_CHK_COMPLETE Then
             Exit Sub
         Else
             '単語をファイルに書き込む
@@ -922,9 +922,9 @@ Public Class frmLearnTest
         Dim strBaseLoc As String = GC_DIR_LOG_LEARN & strCategoryCode1 & "\" & strCategoryCode2
         Dim strLoc As String = strBaseLoc & "\tc" & strLesson & ".txt"
 
-        If strLsnStus = "4" _
-                Or strLsnStus = "7" _
-                Or strLsnStus = "8" Then
+        If strLsnStus = GC_LESSON_STUS_RECHG _
+                Or strLsnStus = GC_LESSON_STUS_RECHG_START_COMPLETE _
+                Or strLsnStus = GC_LESSON_STUS_RECHG_CHK_COMPLETE Then
             Exit Sub
         Else
             '単語をファイルに書き込む
@@ -940,9 +940,9 @@ Public Class frmLearnTest
     Public Sub registStatus()
 
         ' Same rule as the word writers: after lesson 4 the stored status is left as it is.
-        If strLsnStus = "4" _
-                Or strLsnStus = "7" _
-                Or strLsnStus = "8" Then
+        If strLsnStus = GC_LESSON_STUS_RECHG _
+                Or strLsnStus = GC_LESSON_STUS_RECHG_START_COMPLETE _
+                Or strLsnStus = GC_LESSON_STUS_RECHG_CHK_COMPLETE Then
             Exit Sub
         End If
 
@@ -1005,9 +1005,9 @@ Public Class frmLearnTest
                 strBaseLocLsn = GC_DIR_LOG_LEARN & strCategoryCode1 & "\" & strCategoryCode2
                 strLocLsn = strBaseLocLsn & "\ti" & strLesson & ".txt"
                 If Not My.Computer.FileSystem.FileExists(strLocLsn) Then
-                    htCateLessStus(strCategoryCode2) = "5"
+                    htCateLessStus(strCategoryCode2) = GC_LESSON_STUS_START_COMPLETE
                 Else
-                    htCateLessStus(strCategoryCode2) = "1"
+                    htCateLessStus(strCategoryCode2) = GC_LESSON_STUS_START
                 End If
             End If
 
@@ -1015,9 +1015,9 @@ Public Class frmLearnTest
                 strBaseLocLsn = GC_DIR_LOG_LEARN & strCategoryCode1 & "\" & strCategoryCode2
                 strLocLsn = strBaseLocLsn & "\ti" & strLesson & ".txt"
                 If Not My.Computer.FileSystem.FileExists(strLocLsn) Then
-                    htCateLessStus(strCategoryCode2) = "6"
+                    htCateLessStus(strCategoryCode2) = GC_LESSON_STUS_CHK_COMPLETE
                 Else
-                    htCateLessStus(strCategoryCode2) = "2"
+                    htCateLessStus(strCategoryCode2) = GC_LESSON_STUS_CHK
                 End If
             End If
 
@@ -1026,10 +1026,10 @@ Public Class frmLearnTest
             End If
 
             If strLesson = "4" Then
-                If htCateLessStus(strCategoryCode2) = "5" Then
-                    htCateLessStus(strCategoryCode2) = "7"
-                ElseIf htCateLessStus(strCategoryCode2) = "6" Then
-                    htCateLessStus(strCategoryCode2) = "8"
+                If htCateLessStus(strCategoryCode2) = GC_LESSON_STUS_START_COMPLETE Then
+                    htCateLessStus(strCategoryCode2) = GC_LESSON_STUS_RECHG_START_COMPLETE
+                ElseIf htCateLessStus(strCategoryCode2) = GC_LESSON_STUS_CHK_COMPLETE Then
+                    htCateLessStus(strCategoryCode2) = GC_LESSON_STUS_RECHG_CHK_COMPLETE
                 Else
                     htCateLessStus(strCategoryCode2) = strLesson
                 End If
@@ -1045,7 +1045,7 @@ Public Class frmLearnTest
                 strBaseLocLsn = GC_DIR_LOG_LEARN & strCategoryCode1 & "\" & strCategoryCode2
                 strLocLsn = strBaseLocLsn & "\ti" & strLesson & ".txt"
                 If Not My.Computer.FileSystem.FileExists(strLocLsn) Then
-                    htCateLessStus.Add(strCategoryCode2, "5")
+                    htCateLessStus.Add(strCategoryCode2, GC_LESSON_STUS_START_COMPLETE)
                 Else
                     htCateLessStus.Add(strCategoryCode2, strLesson)
                 End If
@@ -1055,7 +1055,7 @@ Public Class frmLearnTest
                 strBaseLocLsn = GC_DIR_LOG_LEARN & strCategoryCode1 & "\" & strCategoryCode2
                 strLocLsn = strBaseLocLsn & "\ti" & strLesson & ".txt"
                 If Not My.Computer.FileSystem.FileExists(strLocLsn) Then
-                    htCateLessStus.Add(strCategoryCode2, "6")
+                    htCateLessStus.Add(strCategoryCode2, GC_LESSON_STUS_CHK_COMPLETE)
                 Else
                     htCateLessStus.Add(strCategoryCode2, strLesson)
                 End If
@@ -1096,13 +1096,13 @@ Public Class frmLearnTest
         End If
 
         If cbShowThai.Checked Then
-            GC_SHOW_THAI = "1"
+            GC_SHOW_THAI = GC_FLG_SHOW
             lbAnsThai1.Visible = True
             lbAnsThai2.Visible = True
             lbAnsThai3.Visible = True
             lbAnsThai4.Visible = True
         Else
-            GC_SHOW_THAI = "2"
+            GC_SHOW_THAI = GC_FLG_NO_SHOW
             lbAnsThai1.Visible = False
             lbAnsThai2.Visible = False
             lbAnsThai3.Visible = False
@@ -1118,13 +1118,13 @@ Public Class frmLearnTest
             Exit Sub
         End If
         If cbShowPhon.Checked Then
-            GC_SHOW_PHON = "1"
+            GC_SHOW_PHON = GC_FLG_SHOW
             lbAnsPhon1.Visible = True
             lbAnsPhon2.Visible = True
             lbAnsPhon3.Visible = True
             lbAnsPhon4.Visible = True
         Else
-            GC_SHOW_PHON = "2"
+            GC_SHOW_PHON = GC_FLG_NO_SHOW
             lbAnsPhon1.Visible = False
             lbAnsPhon2.Visible = False
             lbAnsPhon3.Visible = False
@@ -1141,13 +1141,13 @@ Public Class frmLearnTest
         End If
 
         If cbShowThaiKana.Checked Then
-            GC_SHOW_THAI_KANA = "1"
+            GC_SHOW_THAI_KANA = GC_FLG_SHOW
             lbAnsKana1.Visible = True
             lbAnsKana2.Visible = True
             lbAnsKana3.Visible = True
             lbAnsKana4.Visible = True
         Else
-            GC_SHOW_THAI_KANA = "2"
+            GC_SHOW_THAI_KANA = GC_FLG_NO_SHOW
             lbAnsKana1.Visible = False
             lbAnsKana2.Visible = False
             lbAnsKana3.Visible = False

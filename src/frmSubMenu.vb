@@ -1292,12 +1292,12 @@ Public Class frmSubMenu
                             ' Both cases apply the same test: a word counts only when its level
                             ' field equals GC_STUDY_LEVEL. For any other level setting no word is
                             ' counted, and every label shows [0].
-                            Case "1"
+                            Case comConst.GC_STUDY_LEVEL_1
 
                                 '--- 級ステータス一致 ---
                                 If cols(comConst.GC_WORD_LEVEL) = comConst.GC_STUDY_LEVEL Then intCntSub(cols(comConst.GC_WORD_CAT2) - 1) += 1
 
-                            Case "2"
+                            Case comConst.GC_STUDY_LEVEL_2
 
                                 '--- 級ステータス一致 ---
                                 If cols(comConst.GC_WORD_LEVEL) = comConst.GC_STUDY_LEVEL Then intCntSub(cols(comConst.GC_WORD_CAT2) - 1) += 1
@@ -1514,7 +1514,7 @@ Public Class frmSubMenu
 
                                         ' Value "1": Start is marked done and チェック is enabled;
                                         ' 再チェック and 再チャレンジ are disabled.
-                                        Case "1"
+                                        Case GC_LESSON_STUS_START
 
                                             If ctl2.Text.StartsWith("スタート") Then
 
@@ -1539,7 +1539,7 @@ Public Class frmSubMenu
 
                                         ' Value "2": Start and チェック are marked done and 再チェック is
                                         ' enabled; 再チャレンジ stays disabled.
-                                        Case "2"
+                                        Case GC_LESSON_STUS_CHK
 
 
                                             If ctl2.Text.StartsWith("スタート") Then
@@ -1566,7 +1566,7 @@ Public Class frmSubMenu
 
                                         ' Value "3": Start, チェック and 再チェック are marked done, and
                                         ' 再チャレンジ becomes usable.
-                                        Case "3"
+                                        Case GC_LESSON_STUS_RECHK
 
 
                                             If ctl2.Text.StartsWith("スタート") Then
@@ -1596,7 +1596,7 @@ Public Class frmSubMenu
                                             If ctl2.Text.StartsWith("再チャレンジ") Then ctl2.Enabled = True
 
                                         ' Value "4": all four buttons are marked done.
-                                        Case "4"
+                                        Case GC_LESSON_STUS_RECHG
 
 
                                             If ctl2.Text.StartsWith("スタート") Then
@@ -1636,7 +1636,7 @@ Public Class frmSubMenu
 
                                         ' Value "5": Start is marked done; チェック and 再チェック become
                                         ' "－" and are disabled; 再チャレンジ is enabled.
-                                        Case "5"
+                                        Case GC_LESSON_STUS_START_COMPLETE
 
                                             If ctl2.Text.StartsWith("スタート") Then
 
@@ -1669,7 +1669,7 @@ Public Class frmSubMenu
 
                                         ' Value "6": Start and チェック are marked done; 再チェック becomes
                                         ' "－" and is disabled; 再チャレンジ is enabled.
-                                        Case "6"
+                                        Case GC_LESSON_STUS_CHK_COMPLETE
 
                                             If ctl2.Text.StartsWith("スタート") Then
 
@@ -1698,7 +1698,7 @@ Public Class frmSubMenu
 
                                         ' Value "7": this is the same as "5", except that 再チャレンジ
                                         ' is also marked done.
-                                        Case "7"
+                                        Case GC_LESSON_STUS_RECHG_START_COMPLETE
 
                                             If ctl2.Text.StartsWith("スタート") Then
 
@@ -1733,7 +1733,7 @@ Public Class frmSubMenu
 
                                         ' Value "8": this is the same as "6", except that 再チャレンジ
                                         ' is also marked done.
-                                        Case "8"
+                                        Case GC_LESSON_STUS_RECHG_CHK_COMPLETE
 
                                             If ctl2.Text.StartsWith("スタート") Then
 

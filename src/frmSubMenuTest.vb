@@ -1360,7 +1360,7 @@ Public Class frmSubMenuTest
                                     ' outside "1" to "8" matches no branch and leaves them as they
                                     ' were. On the first pass that means all four enabled, because
                                     ' new buttons start enabled.
-                                    If dictVal = "1" Then
+                                    If dictVal = GC_LESSON_STUS_START Then
                                         '一回スタート
                                         If mbtn.Text.StartsWith("スタート") Then
                                             ' No branch restores a plain label. A "(完)" mark stays
@@ -1381,7 +1381,7 @@ Public Class frmSubMenuTest
                                         If mbtn.Text.StartsWith("再チャレンジ") Then
                                             mbtn.Enabled = False
                                         End If
-                                    ElseIf dictVal = "2" Then
+                                    ElseIf dictVal = GC_LESSON_STUS_CHK Then
                                         '一回スタートし二回チェック
                                         If mbtn.Text.StartsWith("スタート") Then
                                             ' Level 2: start and check done, re-check opened,
@@ -1401,7 +1401,7 @@ Public Class frmSubMenuTest
                                         If mbtn.Text.StartsWith("再チャレンジ") Then
                                             mbtn.Enabled = False
                                         End If
-                                    ElseIf dictVal = "3" Then
+                                    ElseIf dictVal = GC_LESSON_STUS_RECHK Then
                                         '一回スタートし三回チェック
                                         If mbtn.Text.StartsWith("スタート") Then
                                             ' Level 3: start, check and re-check done,
@@ -1423,7 +1423,7 @@ Public Class frmSubMenuTest
                                         If mbtn.Text.StartsWith("再チャレンジ") Then
                                             mbtn.Enabled = True
                                         End If
-                                    ElseIf dictVal = "4" Then
+                                    ElseIf dictVal = GC_LESSON_STUS_RECHG Then
                                         '一回スタートし四回チェック
                                         If mbtn.Text.StartsWith("スタート") Then
                                             ' Level 4: all four buttons are marked done.
@@ -1450,7 +1450,7 @@ Public Class frmSubMenuTest
                                             mbtn.ForeColor = Color.Blue
                                             '「再チャレンジ」は終わるまで毎回行うものなので終了扱いにしない
                                         End If
-                                    ElseIf dictVal = "5" Then
+                                    ElseIf dictVal = GC_LESSON_STUS_START_COMPLETE Then
                                         '一回スタートしチェックはもうない
                                         If mbtn.Text.StartsWith("スタート") Then
                                             ' Level 5: start done, check and re-check closed,
@@ -1474,7 +1474,7 @@ Public Class frmSubMenuTest
                                         If mbtn.Text.StartsWith("再チャレンジ") Then
                                             mbtn.Enabled = True
                                         End If
-                                    ElseIf dictVal = "6" Then
+                                    ElseIf dictVal = GC_LESSON_STUS_CHK_COMPLETE Then
                                         '一回スタートし一回チェック。これ以降なし
                                         If mbtn.Text.StartsWith("スタート") Then
                                             ' Level 6: start and check done, re-check closed,
@@ -1495,7 +1495,7 @@ Public Class frmSubMenuTest
                                         If mbtn.Text.StartsWith("再チャレンジ") Then
                                             mbtn.Enabled = True
                                         End If
-                                    ElseIf dictVal = "7" Then
+                                    ElseIf dictVal = GC_LESSON_STUS_RECHG_START_COMPLETE Then
                                         '一回スタートし二回チェック、一度の再チェック。この後一度再チャレンジ（始めボタンが再チャレンジに替化）しこの課題は終わり。再チャレンジした回数はかんけいない（デフォルト2回）(再チェック連打の対応)
                                         If mbtn.Text.StartsWith("スタート") Then
                                             ' Level 7: start done, check and re-check closed,
@@ -1519,7 +1519,7 @@ Public Class frmSubMenuTest
                                             mbtn.Enabled = True
                                         End If
 
-                                    ElseIf dictVal = "8" Then
+                                    ElseIf dictVal = GC_LESSON_STUS_RECHG_CHK_COMPLETE Then
                                         '一回スタートし三回チェック、一度の再チェック。この後一度再チャレンジ（始めボタンが再チャレンジに替化）しこの課題は終わり。再チャレンジした回数はかんけいない（デフォルト3回）(再チェック連打の対応)
                                         If mbtn.Text.StartsWith("スタート") Then
                                             ' Level 8: the same as level 7, except that check
@@ -1586,7 +1586,7 @@ Public Class frmSubMenuTest
                         ' value counts none. The learning log is not read here, so the figure is
                         ' the number of words in the file, not the number still unstarted.
                         Select Case ComConst.GC_STUDY_LEVEL
-                            Case "1"
+                            Case ComConst.GC_STUDY_LEVEL_1
                                 If currentRow(ComConst.GC_WORD_TEST_LEVEL) = ComConst.GC_STUDY_LEVEL Then
                                     ' Counts go by subcategory number, not by list order: number 2
                                     ' adds to the second counter, whatever name the second row
@@ -1595,7 +1595,7 @@ Public Class frmSubMenuTest
                                     ' not handle.
                                     wCnt(currentRow(ComConst.GC_WORD_TEST_CAT2) - 1) += 1
                                 End If
-                            Case "2"
+                            Case ComConst.GC_STUDY_LEVEL_2
                                 wCnt(currentRow(ComConst.GC_WORD_TEST_CAT2) - 1) += 1
                         End Select
 
