@@ -409,7 +409,7 @@ Public Class frmLearn
         ' KeyPreview is True, so the form receives keys even though tbJp is read-only and cannot
         ' take focus by Tab.
         Select Case e.KeyChar
-            Case Microsoft.VisualBasic.ChrW(13)
+            Case Microsoft.VisualBasic.ChrW(Keys.Enter)
                 ' Enterキー
                 If lbJpKana.Text = "" Then
                     ' myAL holds its rows as Object, so they are indexed by late binding, which
@@ -433,11 +433,11 @@ Public Class frmLearn
                 enterKeyDown()
 
                 Exit Select
-            Case Microsoft.VisualBasic.ChrW(8)
+            Case Microsoft.VisualBasic.ChrW(Keys.Back)
                 ' BackSpace
                 lbJpKana.Text = ""
                 Exit Select
-            Case Microsoft.VisualBasic.ChrW(27)
+            Case Microsoft.VisualBasic.ChrW(Keys.Escape)
                 ' Esc
                 Me.Close()
                 Exit Select

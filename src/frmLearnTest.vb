@@ -732,7 +732,7 @@ Public Class frmLearnTest
     Private Sub frmLearnTest_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
 
         'エンターキーが押された場合
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = Chr(Keys.Enter) Then
 
             ' All four marks hidden means the answer has not been shown yet. The first Enter shows
             ' it without writing to ti or tc, and the next Enter moves on.
@@ -762,7 +762,7 @@ Public Class frmLearnTest
                 Call enterKeyDown()
             End If
 
-        ElseIf e.KeyChar = Chr(27) Then
+        ElseIf e.KeyChar = Chr(Keys.Escape) Then
             '終了
             Me.Close()
 

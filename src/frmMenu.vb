@@ -129,8 +129,7 @@ Public Class frmMenu
     Private Sub frmMenu_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' KeyPreview is set on this form, so Esc reaches here even while a button has focus.
         Select Case AscW(e.KeyChar)
-            ' 27 is the Esc character code.
-            Case 27
+            Case Keys.Escape
                 'Esc
                 Me.Close()
             ' Every other key is left alone.
