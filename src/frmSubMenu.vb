@@ -354,7 +354,7 @@ Public Class frmSubMenu
                 '--- LEFT位置 ---
                 Dim left As Integer = 170
                 '--- ブランク幅・高さ ---
-                Dim buttonBlankCrmnMdl As Integer = 5
+                Dim buttonBlankWidth As Integer = 5
                 ' Both gaps are 5 pixels: one is horizontal between buttons, the other is the
                 ' vertical drop of a label below its row's buttons.
                 Dim buttonBlankHeight As Integer = 5
@@ -400,19 +400,19 @@ Public Class frmSubMenu
                         ' This reads Right of the Start button, so its Width must already be 100.
                         ' 170 + 100 + 5 = 275, and each next button repeats the step: 380, then
                         ' 485.
-                        Me.btChkAdd1.Left = Me.btStartAdd1.Right + buttonBlankCrmnMdl
+                        Me.btChkAdd1.Left = Me.btStartAdd1.Right + buttonBlankWidth
                         Me.btChkAdd1.Top = TOP_Button + (i + 1) * 28
                         Me.btChkAdd1.Text = checkButtonName
 
                         '--- 再チェックボタンの設定 ---
                         Me.btReChkAdd1.Width = 100
-                        Me.btReChkAdd1.Left = Me.btChkAdd1.Right + buttonBlankCrmnMdl
+                        Me.btReChkAdd1.Left = Me.btChkAdd1.Right + buttonBlankWidth
                         Me.btReChkAdd1.Top = TOP_Button + (i + 1) * 28
                         Me.btReChkAdd1.Text = rechkButtonName
 
                         '--- 再チャレンジボタンの設定 ---
                         Me.btReChgAdd1.Width = 100
-                        Me.btReChgAdd1.Left = Me.btReChkAdd1.Right + buttonBlankCrmnMdl
+                        Me.btReChgAdd1.Left = Me.btReChkAdd1.Right + buttonBlankWidth
                         Me.btReChgAdd1.Top = TOP_Button + (i + 1) * 28
                         Me.btReChgAdd1.Text = rechgButtonName
 

@@ -131,7 +131,7 @@ Public Class frmSubMenuTest
         strCategoryCode = str
     End Sub
 
-#Region "モンテクリック"
+#Region "ボタンクリック"
 
     ''' <summary>
     ''' Start handlers. The second argument is the row position as text, "1" to "16", and the third
@@ -1189,7 +1189,7 @@ Public Class frmSubMenuTest
         ''大カテゴリーのセットをする
         Dim setCategoryDict As New Hashtable
         ' Category file: comma separated, with column 0 the category code and column 1 its name.
-        Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(ComConst.GC_DIR_PATH_FILE + ComConst.GC_FILE_NAME_CAT1)
+        Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(comConst.GC_DIR_PATH_FILE + comConst.GC_FILE_NAME_CAT1)
             MyReader.TextFieldType = FileIO.FieldType.Delimited
             MyReader.SetDelimiters(",")
             Dim currentRow As String()
@@ -1258,7 +1258,7 @@ Public Class frmSubMenuTest
 
         ' One log per category. For example, with strCategoryCode "3" the file is GC_DIR_LOG_LEARN
         ' + "3\ts3.txt".
-        Dim dirLearningLogPathLesson As String = ComConst.GC_DIR_LOG_LEARN + strCategoryCode
+        Dim dirLearningLogPathLesson As String = comConst.GC_DIR_LOG_LEARN + strCategoryCode
         Dim fileLearningLog As String = dirLearningLogPathLesson + "\ts" + strCategoryCode + ".txt"
 
         '履歴書が無ければ
@@ -1564,7 +1564,7 @@ Public Class frmSubMenuTest
         Dim wCnt(intCnt) As Integer
 
         'カウント実施
-        Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(ComConst.GC_DIR_PATH_FILE + ComConst.GC_FILE_NAME_WORDS_TEST)
+        Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(comConst.GC_DIR_PATH_FILE + comConst.GC_FILE_NAME_WORDS_TEST)
             MyReader.TextFieldType = FileIO.FieldType.Delimited
             ' The word file is split on ";", unlike the comma-separated category and log files.
             MyReader.SetDelimiters(";")
@@ -1579,24 +1579,24 @@ Public Class frmSubMenuTest
                     currentRow = MyReader.ReadFields()
 
                     '大カテゴリーコードがあっているか？
-                    If currentRow(ComConst.GC_WORD_TEST_CAT1) = strCategoryCode Then
+                    If currentRow(comConst.GC_WORD_TEST_CAT1) = strCategoryCode Then
                         ' Word file columns: 3 is the category code, 4 the subcategory number
                         ' counted from 1, and 9 the word's level. GC_STUDY_LEVEL "1" counts only
                         ' level "1" words, "2" counts every word of the category, and any other
                         ' value counts none. The learning log is not read here, so the figure is
                         ' the number of words in the file, not the number still unstarted.
-                        Select Case ComConst.GC_STUDY_LEVEL
-                            Case ComConst.GC_STUDY_LEVEL_1
-                                If currentRow(ComConst.GC_WORD_TEST_LEVEL) = ComConst.GC_STUDY_LEVEL Then
+                        Select Case comConst.GC_STUDY_LEVEL
+                            Case comConst.GC_STUDY_LEVEL_1
+                                If currentRow(comConst.GC_WORD_TEST_LEVEL) = comConst.GC_STUDY_LEVEL Then
                                     ' Counts go by subcategory number, not by list order: number 2
                                     ' adds to the second counter, whatever name the second row
                                     ' shows. A number below 1 or above intCnt + 1, or a
                                     ' non-numeric one, throws an exception that this Catch does
                                     ' not handle.
-                                    wCnt(currentRow(ComConst.GC_WORD_TEST_CAT2) - 1) += 1
+                                    wCnt(currentRow(comConst.GC_WORD_TEST_CAT2) - 1) += 1
                                 End If
-                            Case ComConst.GC_STUDY_LEVEL_2
-                                wCnt(currentRow(ComConst.GC_WORD_TEST_CAT2) - 1) += 1
+                            Case comConst.GC_STUDY_LEVEL_2
+                                wCnt(currentRow(comConst.GC_WORD_TEST_CAT2) - 1) += 1
                         End Select
 
 
